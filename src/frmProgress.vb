@@ -1,0 +1,16 @@
+Public Class frmProgress
+    '2007/03/13 Add
+    Public Sub ViewProgBar()
+        Dim i As Integer
+        With ProgBar
+            .Minimum = 0
+            .Maximum = 100000
+            .Value = 0
+            ' Upper bound must not exceed Maximum, or setting Value throws.
+            For i = 0 To 100000
+                .Value = i
+            Next
+        End With
+    End Sub
+
+End Class

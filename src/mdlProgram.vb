@@ -1,0 +1,13 @@
+Module mdlProgram
+    ''' <summary>
+    ''' 應用程式的主進入點。
+    ''' </summary>
+    <STAThread()> _
+    Public Sub Main()
+        Application.EnableVisualStyles()
+        ' Must run before the first window is created, or it throws.
+        Application.SetCompatibleTextRenderingDefault(False)
+        Application.Run(New frmMain)
+        Exit Sub
+    End Sub
+End Module

@@ -1,0 +1,104 @@
+Module mdlSaveLoad
+    ''' <summary>
+    ''' Only version 5.0 files are read; any other version leaves every setting unchanged. Tables
+    ''' are appended to the current ones.
+    ''' </summary>
+    Public Sub F_LoadPara(ByVal LoadFileName As String)
+        Dim TableMax As Integer
+        Dim tmpi As Integer
+        Dim TableChecked As Boolean
+        Dim str As String
+        str = ""
+        Dim tmpDouble As Double
+        If F_GetIniFileValue(LoadFileName, g_IniParaName.Sect_COMMON, g_IniParaName.Key_Version, "0", tmpDouble) Then
+            tmpDouble = tmpDouble
+        End If
+        If tmpDouble = CDbl("5.0") Then
+            If F_GetIniFileValue(LoadFileName, g_IniParaName.Sect_InOutFile, g_IniParaName.Key_Radio_File, "true", g_Radio_File) Then
+                g_Radio_File = g_Radio_File
+            End If
+            If F_GetIniFileValue(LoadFileName, g_IniParaName.Sect_InOutFile, g_IniParaName.Key_Extension, "", g_InputExtension) Then
+            End If
+            If F_GetIniFileValue(LoadFileName, g_IniParaName.Sect_InOutFile, g_IniParaName.Key_InFile, "", g_InFile) Then
+            End If
+            If F_GetIniFileValue(LoadFileName, g_IniParaName.Sect_InOutFile, g_IniParaName.Key_OutFile, "", g_OutFile) Then
+            End If
+            If F_GetIniFileValue(LoadFileName, g_IniParaName.Sect_InOutFile, g_IniParaName.Key_MultiLine, "true", g_MultiLine) Then
+                g_MultiLine = g_MultiLine
+            End If
+            If F_GetIniFileValue(LoadFileName, g_IniParaName.Sect_InOutFile, g_IniParaName.Key_TableMax, "0", TableMax) Then
+                TableMax = TableMax
+            End If
+            ' Table sections are numbered from 1, matching F_SavePara.
+            For tmpi = 1 To TableMax
+                If F_GetIniFileValue(LoadFileName, g_IniParaName.Sect_TableFileNo & tmpi, g_IniParaName.Key_TableUsed, "true", TableChecked) Then
+                    TableChecked = TableChecked
+                End If
+                If F_GetIniFileValue(LoadFileName, g_IniParaName.Sect_TableFileNo & tmpi, g_IniParaName.Key_TableName, "", str) Then
+                End If
+                If TableChecked Then
+                    g_TableFullName.Add(str)
+                Else
+                    g_TableFullName.Add("#" & str)
+                End If
+            Next
+        End If
+    End Sub
+    ''' <summary>
+    ''' Settings are copied into the globals first, so the file holds the values now stored in
+    ''' My.Settings.
+    ''' </summary>
+    Public Sub F_SavePara(ByVal SaveFileName As String)
+        Dim i As Integer
+        g_InFile = My.Settings.InFileName
+        g_OutFile = My.Settings.OutFileName
+        g_InputExtension = My.Settings.Extension
+        g_Radio_File = My.Settings.CheckFile
+        ' Must stay "5.0" or F_LoadPara ignores the file.
+        F_WriteIniFileValue(SaveFileName, g_IniParaName.Sect_COMMON, g_IniParaName.Key_Version, "5.0", True)
+        F_WriteIniFileValue(SaveFileName, g_IniParaName.Sect_InOutFile, g_IniParaName.Key_Radio_File, CStr(g_Radio_File), True)
+        F_WriteIniFileValue(SaveFileName, g_IniParaName.Sect_InOutFile, g_IniParaName.Key_Extension, g_InputExtension, True)
+        F_WriteIniFileValue(SaveFileName, g_IniParaName.Sect_InOutFile, g_IniParaName.Key_InFile, g_InFile, True)
+        F_WriteIniFileValue(SaveFileName, g_IniParaName.Sect_InOutFile, g_IniParaName.Key_OutFile, g_OutFile, True)
+        F_WriteIniFileValue(SaveFileName, g_IniParaName.Sect_InOutFile, g_IniParaName.Key_MultiLine, CStr(g_MultiLine), True)
+        F_WriteIniFileValue(SaveFileName, g_IniParaName.Sect_InOutFile, g_IniParaName.Key_TableMax, CStr(g_TableFullName.Count), True)
+        For i = 0 To g_TableFullName.Count - 1
+            ' A leading "#" means the table is off.
+            If Left(CStr(g_TableFullName(i)), 1) = "#" Then
+                If Not F_WriteIniFileValue(SaveFileName, g_IniParaName.Sect_TableFileNo & CStr(i + 1), g_IniParaName.Key_TableUsed, "false", True) Then
+                End If
+            Else
+                F_WriteIniFileValue(SaveFileName, g_IniParaName.Sect_TableFileNo & CStr(i + 1), g_IniParaName.Key_TableUsed, "true", True)
+            End If
+            F_WriteIniFileValue(SaveFileName, g_IniParaName.Sect_TableFileNo & CStr(i + 1), g_IniParaName.Key_TableName, CStr(g_TableFullName(i)), True)
+        Next
+    End Sub
+    ''' <summary>
+    ''' Imports the older format of one tab-separated tag and value per line; I, O and T set input,
+    ''' output and multiline, R adds a table, and other tags are skipped.
+    ''' </summary>
+    Public Sub F_openpara(ByVal openfilename As String)
+        ' Read in the system ANSI code page.
+        Dim SR As New System.IO.StreamReader(openfilename, System.Text.Encoding.Default)
+        Dim Line As String
+        Dim word() As String
+        Line = SR.ReadLine()
+        While Not Line Is Nothing
+            word = Line.Split(vbTab)
+            If word(0) = "I" Then
+                g_InFile = word(1)
+            ElseIf word(0) = "O" Then
+                g_OutFile = word(1)
+            ElseIf word(0) = "T" Then
+                g_MultiLine = CBool(word(1))
+            ElseIf word(0) = "R" Then
+                g_TableFullName.Add(word(1))
+            End If
+            Line = SR.ReadLine()
+        End While
+        SR.Close()
+        ' This format holds no mode or extension, so fixed values are set.
+        g_Radio_File = True
+        g_InputExtension = "*.txt"
+    End Sub
+End Module
