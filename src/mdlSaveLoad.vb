@@ -50,10 +50,7 @@ Module mdlSaveLoad
     ''' </summary>
     Public Sub F_SavePara(ByVal SaveFileName As String)
         Dim i As Integer
-        g_InFile = My.Settings.InFileName
-        g_OutFile = My.Settings.OutFileName
-        g_InputExtension = My.Settings.Extension
-        g_Radio_File = My.Settings.CheckFile
+        F_SetParaFromSettings()
         ' Must stay "5.0" or F_LoadPara ignores the file.
         F_WriteIniFileValue(SaveFileName, g_IniParaName.Sect_COMMON, g_IniParaName.Key_Version, "5.0", True)
         F_WriteIniFileValue(SaveFileName, g_IniParaName.Sect_InOutFile, g_IniParaName.Key_Radio_File, CStr(g_Radio_File), True)
@@ -70,8 +67,18 @@ Module mdlSaveLoad
             Else
                 F_WriteIniFileValue(SaveFileName, g_IniParaName.Sect_TableFileNo & CStr(i + 1), g_IniParaName.Key_TableUsed, "true", True)
             End If
-            F_WriteIniFileValue(SaveFileName, g_IniParaName.Sect_TableFileNo & CStr(i + 1), g_IniParaName.Key_TableName, CStr(g_TableFullName(i)), True)
+            ' Saved without its "#", which F_LoadPara adds back from TableUsed.
+            F_WriteIniFileValue(SaveFileName, g_IniParaName.Sect_TableFileNo & CStr(i + 1), g_IniParaName.Key_TableName, CStr(g_TableFullName(i)).TrimStart("#"c), True)
         Next
+    End Sub
+    ''' <summary>
+    ''' Copies the window's values, held in My.Settings, into the globals a run and a save read.
+    ''' </summary>
+    Public Sub F_SetParaFromSettings()
+        g_InFile = My.Settings.InFileName
+        g_OutFile = My.Settings.OutFileName
+        g_InputExtension = My.Settings.Extension
+        g_Radio_File = My.Settings.CheckFile
     End Sub
     ''' <summary>
     ''' Imports the older format of one tab-separated tag and value per line; I, O and T set input,

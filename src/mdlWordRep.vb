@@ -142,7 +142,7 @@ Module mdlWordRep
             ' *置換後のOutFileが存在していない場合
         Else
             'OutFileを作成する
-            If mdlOptionCommon.F_MakeFile(OutFileName) = False Then
+            If MakeText(OutFileName) = False Then
                 ' With no existing output, creating and then deleting the file checks that the
                 ' path is writable. It also leaves no empty output behind if a later step fails.
                 Return False
@@ -268,7 +268,7 @@ Module mdlWordRep
         If mdlOptionCommon.F_ExistFile(LogFile, True) = False Then
             ' The log file is created first when it does not exist, so the copy always has a
             ' target.
-            mdlOptionCommon.F_MakeFile(LogFile)
+            MakeText(LogFile)
         End If
         '
         mdlOptionCommon.F_CopyFile(templog, LogFile, True)
