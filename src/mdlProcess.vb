@@ -34,4 +34,47 @@ Module mdlProcess
         list.Items(Newrow) = str
         g_TableFullName(Newrow) = str1
     End Sub
+    ''' <summary>
+    ''' Runs every checked table in list order on the input (g_InFile) into the output (g_OutFile),
+    ''' each later table on the output the one before left. In folder mode each file of the input
+    ''' folder matching g_InputExtension goes to the same name in the output folder. Progress, when
+    ''' given, shows the table and the file. Returns False with ErrMessage naming the failed file.
+    ''' </summary>
+    Public Function F_ExecuteReplace(ByVal Progress As frmProgress, ByRef ErrMessage As String) As Boolean
+        Dim InFiles As New ArrayList
+        Dim SourceFile As String
+        Dim OutFile As String = g_OutFile
+        Try
+            If g_Radio_File Then
+                InFiles.Add(g_InFile)
+            Else
+                InFiles.AddRange(System.IO.Directory.GetFiles(g_InFile, g_InputExtension))
+            End If
+            For Each InFile As String In InFiles
+                If Not g_Radio_File Then
+                    OutFile = System.IO.Path.Combine(g_OutFile, F_GetFileName(InFile))
+                End If
+                SourceFile = InFile
+                For Each TableName As String In g_TableFullName
+                    If Left(TableName, 1) <> "#" Then
+                        If Progress IsNot Nothing Then
+                            Progress.Label_TableName.Text = "変換テーブル：" & F_GetFileName(TableName)
+                            Progress.Label_InFile.Text = "入力ファイル：" & F_GetFileName(InFile)
+                            Progress.Refresh()
+                            Progress.ViewProgBar()
+                        End If
+                        If F_ReplaceExecution(SourceFile, OutFile, TableName, g_MultiLine) = False Then
+                            ErrMessage = "▲エラー" & vbTab & "「" & InFile & "」の置換に失敗しました。"
+                            Return False
+                        End If
+                        SourceFile = OutFile
+                    End If
+                Next
+            Next
+            Return True
+        Catch ex As Exception
+            ErrMessage = "▲エラー" & vbTab & ex.Message
+            Return False
+        End Try
+    End Function
 End Module
