@@ -12,9 +12,26 @@ Public Class frmMain
 
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
+        Dim flg As Short
+        Dim cflg As Short
+        Dim TempLog As String = ""
+        Dim ErrMessage As String = ""
         'セクション・キー定義(ini の読み書きより先に)
         F_SetSectionKeyName()
         g_MultiLine = My.Settings.MultiLineCheck
+        F_SetParaFromSettings()
+        'コマンドラインの確認(パラメータファイル, /AUTO)
+        F_GetTempFile(g_DefaultTempPath & "TempLog.text", TempLog)
+        ReadCommand2(TempLog, flg, cflg)
+        If cflg = 1 Then
+            'バッチ処理: ウィンドウを出さずに置換して終了する
+            If F_ExecuteReplace(Nothing, ErrMessage) = False Then
+                ErrEnd(ErrMessage, TempLog, g_LogFIle)
+            End If
+            System.Environment.Exit(ReturnVal)
+        ElseIf flg <> 1 Then
+            ShowPara()
+        End If
         '使用置換表の読み込み
         For i As Integer = 1 To 5
             If CStr(My.Settings("UsedFile" & i)) <> "" Then
