@@ -15,6 +15,10 @@ Public Class MainWindowTests
         Dim Folder As String = ReplaceTests.NewFolder()
         Dim ParaFile As String = Path.Combine(Folder, "p.wr3")
         Using Form As frmMain = ShowMain()
+            Form.AddTable(Path.Combine(Folder, "0.tbl"))
+            F_SavePara(ParaFile)
+            Form.List_Table.SelectedIndex = 0
+            Form.Button_Delete.PerformClick()
             Form.Radio_Folder.Checked = True
             Form.Text_InFile.Text = Path.Combine(Folder, "in")
             Form.Text_Extension.Text = "*.csv"
@@ -71,6 +75,8 @@ Public Class MainWindowTests
             Assert.Equal({"a.tbl", "c.tbl", "b.tbl"}, Form.List_Table.Items.Cast(Of String)())
             Assert.Equal({0, 2}, Form.List_Table.CheckedIndices.Cast(Of Integer)())
             Form.List_Table.SelectedIndex = 0
+            Form.Button_Down.PerformClick()
+            Assert.Equal({"#/t/c.tbl", "/t/a.tbl", "/t/b.tbl"}, g_TableFullName.ToArray())
             Form.Button_Delete.PerformClick()
             Assert.Equal({"#/t/c.tbl", "/t/b.tbl"}, g_TableFullName.ToArray())
             Assert.Equal("/t/c.tbl", Settings.UsedFile1)
