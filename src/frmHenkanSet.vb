@@ -10,13 +10,15 @@ Public Class frmHenkanSet
 
     Private Sub CanselButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CanselButton.Click
 
-        ' Leaves g_MultiLine unchanged, though clicks have already reached MySettings through the
-        ' binding.
+        ' Leaves g_MultiLine unchanged; FormClosing puts it back into MySettings, which clicks have
+        ' already reached through the binding.
         Me.Close()
 
     End Sub
 
     Private Sub frmHenkanSet_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+
+        My.Settings.MultiLineCheck = g_MultiLine
 
     End Sub
 
