@@ -86,24 +86,24 @@ Module mdlSaveLoad
     ''' </summary>
     Public Sub F_openpara(ByVal openfilename As String)
         ' Read in the system ANSI code page.
-        Dim SR As New System.IO.StreamReader(openfilename, System.Text.Encoding.Default)
-        Dim Line As String
-        Dim word() As String
-        Line = SR.ReadLine()
-        While Not Line Is Nothing
-            word = Line.Split(vbTab)
-            If word(0) = "I" Then
-                g_InFile = word(1)
-            ElseIf word(0) = "O" Then
-                g_OutFile = word(1)
-            ElseIf word(0) = "T" Then
-                g_MultiLine = CBool(word(1))
-            ElseIf word(0) = "R" Then
-                g_TableFullName.Add(word(1))
-            End If
+        Using SR As New System.IO.StreamReader(openfilename, System.Text.Encoding.Default)
+            Dim Line As String
+            Dim word() As String
             Line = SR.ReadLine()
-        End While
-        SR.Close()
+            While Not Line Is Nothing
+                word = Line.Split(vbTab)
+                If word(0) = "I" Then
+                    g_InFile = word(1)
+                ElseIf word(0) = "O" Then
+                    g_OutFile = word(1)
+                ElseIf word(0) = "T" Then
+                    g_MultiLine = CBool(word(1))
+                ElseIf word(0) = "R" Then
+                    g_TableFullName.Add(word(1))
+                End If
+                Line = SR.ReadLine()
+            End While
+        End Using
         ' This format holds no mode or extension, so fixed values are set.
         g_Radio_File = True
         g_InputExtension = "*.txt"
