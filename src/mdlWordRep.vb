@@ -171,6 +171,10 @@ Module mdlWordRep
             '
             'Perl実行
             If mdlOptionCommon.F_WordRepExecutePerl(TempInFile, TempOutFile, TempTableFile, MultiLine, ErrMessage) = False Then
+                '作成した一時ファイルをすべて削除
+                mdlOptionCommon.F_DeleteFile(TempInFile, True)
+                mdlOptionCommon.F_DeleteFile(TempOutFile, True)
+                mdlOptionCommon.F_DeleteFile(TempTableFile, True)
                 Return False
             End If
             '
@@ -192,7 +196,8 @@ Module mdlWordRep
             '作成した一時ファイルをすべて削除
             mdlOptionCommon.F_DeleteFile(TempInFile, True)
             mdlOptionCommon.F_DeleteFile(TempOutFile, True)
-            ' Temporary files are removed on success here, and in the Catch block on an exception.
+            ' Temporary files are removed on success here, after a Perl failure above, and in the
+            ' Catch block on an exception.
             mdlOptionCommon.F_DeleteFile(TempTableFile, True)
             '
             Return True
@@ -238,7 +243,7 @@ Module mdlWordRep
     Public Function MakeText(ByVal Filename As String) As Boolean
         Dim DataPath As String = ""
         '
-        If mdlOptionCommon.F_GetDriveExistence(DataPath) = False Then
+        If mdlOptionCommon.F_GetDriveExistence(Filename) = False Then
             Return False
         End If
         '
