@@ -5,41 +5,27 @@ Module mdlSaveLoad
     ''' </summary>
     Public Sub F_LoadPara(ByVal LoadFileName As String)
         Dim TableMax As Integer
-        Dim tmpi As Integer
+        Dim i As Integer
         Dim TableChecked As Boolean
-        Dim str As String
-        str = ""
-        Dim tmpDouble As Double
-        If F_GetIniFileValue(LoadFileName, g_IniParaName.Sect_COMMON, g_IniParaName.Key_Version, "0", tmpDouble) Then
-            tmpDouble = tmpDouble
-        End If
-        If tmpDouble = CDbl("5.0") Then
-            If F_GetIniFileValue(LoadFileName, g_IniParaName.Sect_InOutFile, g_IniParaName.Key_Radio_File, "true", g_Radio_File) Then
-                g_Radio_File = g_Radio_File
-            End If
-            If F_GetIniFileValue(LoadFileName, g_IniParaName.Sect_InOutFile, g_IniParaName.Key_Extension, "", g_InputExtension) Then
-            End If
-            If F_GetIniFileValue(LoadFileName, g_IniParaName.Sect_InOutFile, g_IniParaName.Key_InFile, "", g_InFile) Then
-            End If
-            If F_GetIniFileValue(LoadFileName, g_IniParaName.Sect_InOutFile, g_IniParaName.Key_OutFile, "", g_OutFile) Then
-            End If
-            If F_GetIniFileValue(LoadFileName, g_IniParaName.Sect_InOutFile, g_IniParaName.Key_MultiLine, "true", g_MultiLine) Then
-                g_MultiLine = g_MultiLine
-            End If
-            If F_GetIniFileValue(LoadFileName, g_IniParaName.Sect_InOutFile, g_IniParaName.Key_TableMax, "0", TableMax) Then
-                TableMax = TableMax
-            End If
+        Dim TableName As String
+        TableName = ""
+        Dim Version As Double
+        F_GetIniFileValue(LoadFileName, g_IniParaName.Sect_COMMON, g_IniParaName.Key_Version, "0", Version)
+        If Version = CDbl("5.0") Then
+            F_GetIniFileValue(LoadFileName, g_IniParaName.Sect_InOutFile, g_IniParaName.Key_Radio_File, "true", g_Radio_File)
+            F_GetIniFileValue(LoadFileName, g_IniParaName.Sect_InOutFile, g_IniParaName.Key_Extension, "", g_InputExtension)
+            F_GetIniFileValue(LoadFileName, g_IniParaName.Sect_InOutFile, g_IniParaName.Key_InFile, "", g_InFile)
+            F_GetIniFileValue(LoadFileName, g_IniParaName.Sect_InOutFile, g_IniParaName.Key_OutFile, "", g_OutFile)
+            F_GetIniFileValue(LoadFileName, g_IniParaName.Sect_InOutFile, g_IniParaName.Key_MultiLine, "true", g_MultiLine)
+            F_GetIniFileValue(LoadFileName, g_IniParaName.Sect_InOutFile, g_IniParaName.Key_TableMax, "0", TableMax)
             ' Table sections are numbered from 1, matching F_SavePara.
-            For tmpi = 1 To TableMax
-                If F_GetIniFileValue(LoadFileName, g_IniParaName.Sect_TableFileNo & tmpi, g_IniParaName.Key_TableUsed, "true", TableChecked) Then
-                    TableChecked = TableChecked
-                End If
-                If F_GetIniFileValue(LoadFileName, g_IniParaName.Sect_TableFileNo & tmpi, g_IniParaName.Key_TableName, "", str) Then
-                End If
+            For i = 1 To TableMax
+                F_GetIniFileValue(LoadFileName, g_IniParaName.Sect_TableFileNo & i, g_IniParaName.Key_TableUsed, "true", TableChecked)
+                F_GetIniFileValue(LoadFileName, g_IniParaName.Sect_TableFileNo & i, g_IniParaName.Key_TableName, "", TableName)
                 If TableChecked Then
-                    g_TableFullName.Add(str)
+                    g_TableFullName.Add(TableName)
                 Else
-                    g_TableFullName.Add("#" & str)
+                    g_TableFullName.Add("#" & TableName)
                 End If
             Next
         End If
@@ -62,8 +48,7 @@ Module mdlSaveLoad
         For i = 0 To g_TableFullName.Count - 1
             ' A leading "#" means the table is off.
             If Left(CStr(g_TableFullName(i)), 1) = "#" Then
-                If Not F_WriteIniFileValue(SaveFileName, g_IniParaName.Sect_TableFileNo & CStr(i + 1), g_IniParaName.Key_TableUsed, "false", True) Then
-                End If
+                F_WriteIniFileValue(SaveFileName, g_IniParaName.Sect_TableFileNo & CStr(i + 1), g_IniParaName.Key_TableUsed, "false", True)
             Else
                 F_WriteIniFileValue(SaveFileName, g_IniParaName.Sect_TableFileNo & CStr(i + 1), g_IniParaName.Key_TableUsed, "true", True)
             End If
