@@ -6,8 +6,7 @@ Public Class frmProgress
             .Minimum = 0
             .Maximum = 100000
             .Value = 0
-            ' Upper bound must not exceed Maximum, or setting Value throws.
-            For i = 0 To 100000
+            For i = 0 To .Maximum
                 .Value = i
             Next
         End With
