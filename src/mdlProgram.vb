@@ -8,6 +8,5 @@ Module mdlProgram
         ' Must run before the first window is created, or it throws.
         Application.SetCompatibleTextRenderingDefault(False)
         Application.Run(New frmMain)
-        Exit Sub
     End Sub
 End Module
