@@ -109,7 +109,6 @@ Module mdlWordRep
         '
         Dim ErrMessage As String = ""
         Dim CodeNum As Integer
-        Dim TempFilePath As String
         '
         '出力ファイル名のワークファイル用
         Dim TempInFile As String = ""                     'InFile
@@ -160,12 +159,10 @@ Module mdlWordRep
             mdlOptionCommon.F_GetTempFile(mdlOptionCommon.g_DefaultTempPath & "TempOutFile.text", TempOutFile)
             mdlOptionCommon.F_GetTempFile(mdlOptionCommon.g_DefaultTempPath & "TempTableFile.text", TempTableFile)
             'Inファイルのエンコード判定を行い文字コードをUnicodeに統一する
-            TempFilePath = InFileName
             'Inファイルの文字コードの判定
             mdlOptionCommon.F_CodeConvert(InFileName, TempInFile, 2, True, ErrMessage)
             '
             'Tableファイルのエンコード判定を行い文字コードをUnicodeに統一する
-            TempFilePath = TableName
             'Tableファイルの文字コードの判定
             mdlOptionCommon.F_CodeConvert(TableName, TempTableFile, 2, True, ErrMessage)
             '
@@ -179,10 +176,9 @@ Module mdlWordRep
             End If
             '
             'InFileの文字コードの判定
-            TempFilePath = InFileName
             ' The encoding is read from the original input, not the temporary copy, because the
             ' copy has already been converted to code 2.
-            mdlOptionCommon.F_GetFileEncodeNo(TempFilePath, CodeNum, ErrMessage)
+            mdlOptionCommon.F_GetFileEncodeNo(InFileName, CodeNum, ErrMessage)
             '
             'Encodeが一致している場合
             If CodeNum = 2 Then
