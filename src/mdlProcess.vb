@@ -7,32 +7,24 @@ Module mdlProcess
 
         If Oldrow = Newrow Then Exit Sub
         Dim i As Integer
-        Dim str As String
-        Dim str1 As String
+        Dim ItemText As String
+        Dim FullName As String
         ' Kept first, since the shift overwrites position Oldrow.
-        str = CStr(list.Items(Oldrow))
-        str1 = CStr(g_TableFullName(Oldrow))
+        ItemText = CStr(list.Items(Oldrow))
+        FullName = CStr(g_TableFullName(Oldrow))
         If Oldrow > Newrow Then
             For i = Oldrow To Newrow + 1 Step -1
-                If i < 0 Then
-                    list.Items(i) = list.Items(0)
-                    g_TableFullName(i) = g_TableFullName(0)
-                End If
                 list.Items(i) = list.Items(i - 1)
                 g_TableFullName(i) = g_TableFullName(i - 1)
             Next
         Else
             For i = Oldrow To Newrow - 1
-                If i > list.Items.Count - 1 Then
-                    list.Items(i) = list.Items(list.Items.Count - 1)
-                    g_TableFullName(i) = g_TableFullName(list.Items.Count - 1)
-                End If
                 list.Items(i) = list.Items(i + 1)
                 g_TableFullName(i) = g_TableFullName(i + 1)
             Next
         End If
-        list.Items(Newrow) = str
-        g_TableFullName(Newrow) = str1
+        list.Items(Newrow) = ItemText
+        g_TableFullName(Newrow) = FullName
     End Sub
     ''' <summary>
     ''' Runs every checked table in list order on the input (g_InFile) into the output (g_OutFile),
